@@ -26,7 +26,8 @@ Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' These defaults apply when a value is missing: hardware, host, globe, and the placeholder
-        ' texts "Name" and "IP".
+        ' texts "Name" and "IP". The key is made first, as GetValue gives Nothing for a missing key.
+        My.Computer.Registry.CurrentUser.CreateSubKey("Software\CytaFen\Populous IP").Close()
         Dim S1 = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CytaFen\Populous IP", "Hard", 1)
         Dim S2, n1, n2, h1
         S2 = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CytaFen\Populous IP", "Name", "Name")
@@ -83,14 +84,17 @@ Public Class Form1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         Dim Url As String = "http://whatismyip.com/automation/n09230945.asp"
-        Dim hwrqst As Net.HttpWebRequest = Net.HttpWebRequest.Create(Url)
-        Dim myHttpWebResponse As Net.HttpWebResponse = hwrqst.GetResponse()
-        Dim strm As IO.Stream = myHttpWebResponse.GetResponseStream()
-        Dim sr As New IO.StreamReader(strm)
-        ' The whole response body is used as the external address. It is fetched on every launch,
-        ' LAN included. If the request fails, the exception leaves this handler before any game
-        ' starts.
-        external_ip = sr.ReadToEnd()
+        ' Only a game on the globe needs the external address; a LAN game starts without asking.
+        If globe.Checked = True Then
+            Dim hwrqst As Net.HttpWebRequest = Net.HttpWebRequest.Create(Url)
+            Dim myHttpWebResponse As Net.HttpWebResponse = hwrqst.GetResponse()
+            Dim strm As IO.Stream = myHttpWebResponse.GetResponseStream()
+            Dim sr As New IO.StreamReader(strm)
+            ' The whole response body is used as the external address. If the request fails, the
+            ' exception leaves this handler before any game starts.
+            external_ip = sr.ReadToEnd()
+            myHttpWebResponse.Close()
+        End If
         Dim path = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Bullfrog Productions Ltd\Populous: The Beginning", "InstallPath", "")
         ' The first address the resolver returns is passed as /boundip.
         Dim ip As System.Net.IPHostEntry = System.Net.Dns.GetHostByName(System.Net.Dns.GetHostName())

@@ -90,16 +90,17 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub LaunchWithoutTheAddressServiceStartsNoGame()
+    Public Sub LaunchWithoutTheAddressServiceStartsOnlyALanGame()
         Dim proxy = Net.WebRequest.DefaultWebProxy
         Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:1") ' nothing listens there
         Try
             Dim form = Shown()
             Dim before = Logged()
             Assert.Throws(Of Net.WebException)(Sub() form.Button1.PerformClick())
-            form.Close()
             Threading.Thread.Sleep(1000)
             Assert.Equal(before, Logged())
+            form.lan.Checked = True
+            Assert.Equal("D3DPopTB.exe /nName /h tcp IP /boundip " & LocalAddress() & " /allres", Launch(form))
         Finally
             Net.WebRequest.DefaultWebProxy = proxy
         End Try
