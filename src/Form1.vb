@@ -28,26 +28,26 @@ Public Class Form1
         ' These defaults apply when a value is missing: hardware, host, globe, and the placeholder
         ' texts "Name" and "IP". The key is made first, as GetValue gives Nothing for a missing key.
         My.Computer.Registry.CurrentUser.CreateSubKey("Software\CytaFen\Populous IP").Close()
-        Dim S1 = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CytaFen\Populous IP", "Hard", 1)
-        Dim S2, n1, n2, h1
-        S2 = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CytaFen\Populous IP", "Name", "Name")
-        n1 = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CytaFen\Populous IP", "IP", "IP")
-        n2 = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CytaFen\Populous IP", "Host", 1)
-        h1 = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CytaFen\Populous IP", "Globe", 1)
-        TextBox1.Text = S2
-        MaskedTextBox1.Text = n1
+        Dim storedHard = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CytaFen\Populous IP", "Hard", 1)
+        Dim storedName, storedIP, storedHost, storedGlobe
+        storedName = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CytaFen\Populous IP", "Name", "Name")
+        storedIP = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CytaFen\Populous IP", "IP", "IP")
+        storedHost = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CytaFen\Populous IP", "Host", 1)
+        storedGlobe = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CytaFen\Populous IP", "Globe", 1)
+        TextBox1.Text = storedName
+        MaskedTextBox1.Text = storedIP
         ' Any stored value other than 1 selects the second option of the pair.
-        If n2 = 1 Then
+        If storedHost = 1 Then
             host.Checked = True
         Else
             join.Checked = True
         End If
-        If h1 = 1 Then
+        If storedGlobe = 1 Then
             globe.Checked = True
         Else
             lan.Checked = True
         End If
-        If S1 = 1 Then
+        If storedHard = 1 Then
             Hard.Checked = True
         Else
             soft.Checked = True
