@@ -61,21 +61,21 @@ Public Class Form1
     ''' </summary>
     Sub launch_pop(ByVal name, ByVal ip, ByVal localip, ByVal extip, ByVal join_host, ByVal lan, ByVal pop)
         Dim path = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Bullfrog Productions Ltd\Populous: The Beginning", "InstallPath", "")
-        Dim PopProcess As SelreliaProcess
-        Dim PopTBProcess As SelreliaProcess
-        Dim Pop3DProcess As SelreliaProcess
-        Dim PopTB3DProcess As SelreliaProcess
+        Dim SoftLanProcess As SelreliaProcess
+        Dim HardLanProcess As SelreliaProcess
+        Dim SoftGlobeProcess As SelreliaProcess
+        Dim HardGlobeProcess As SelreliaProcess
         If pop = 1 Then
             If lan = 0 Then
-                PopTB3DProcess = New SelreliaProcess(Process.Start(path & "\D3DPopTB.exe", "/n" & name & " /" & join_host & " tcp " & ip & "/boundip " & localip & " /externip " & extip & " /allres"))
+                HardGlobeProcess = New SelreliaProcess(Process.Start(path & "\D3DPopTB.exe", "/n" & name & " /" & join_host & " tcp " & ip & "/boundip " & localip & " /externip " & extip & " /allres"))
             ElseIf lan = 1 Then
-                PopTBProcess = New SelreliaProcess(Process.Start(path & "\D3DPopTB.exe", "/n" & name & " /" & join_host & " tcp " & ip & "/boundip " & localip & " /allres"))
+                HardLanProcess = New SelreliaProcess(Process.Start(path & "\D3DPopTB.exe", "/n" & name & " /" & join_host & " tcp " & ip & "/boundip " & localip & " /allres"))
             End If
         ElseIf pop = 0 Then
             If lan = 0 Then
-                Pop3DProcess = New SelreliaProcess(Process.Start(path & "\PopTB.exe", "/n" & name & " /" & join_host & " tcp " & ip & "/boundip " & localip & " /externip " & extip & " /allres"))
+                SoftGlobeProcess = New SelreliaProcess(Process.Start(path & "\PopTB.exe", "/n" & name & " /" & join_host & " tcp " & ip & "/boundip " & localip & " /externip " & extip & " /allres"))
             ElseIf lan = 1 Then
-                PopProcess = New SelreliaProcess(Process.Start(path & "\PopTB.exe", "/n" & name & " /" & join_host & " tcp " & ip & "/boundip " & localip & " /allres"))
+                SoftLanProcess = New SelreliaProcess(Process.Start(path & "\PopTB.exe", "/n" & name & " /" & join_host & " tcp " & ip & "/boundip " & localip & " /allres"))
             End If
         End If
     End Sub
