@@ -95,7 +95,6 @@ Public Class Form1
             external_ip = sr.ReadToEnd()
             myHttpWebResponse.Close()
         End If
-        Dim path = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Bullfrog Productions Ltd\Populous: The Beginning", "InstallPath", "")
         ' The first address the resolver returns is passed as /boundip.
         Dim ip As System.Net.IPHostEntry = System.Net.Dns.GetHostByName(System.Net.Dns.GetHostName())
         If globe.Checked = True Then
